@@ -1,0 +1,5 @@
+Module Program
+    Sub Main()
+        Application.Run(New VersandKostenTool)
+    End Sub
+End Module
