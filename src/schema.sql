@@ -50,6 +50,7 @@ CREATE TABLE IF NOT EXISTS buchVorgang (
   PRIMARY KEY (Typ, Nummer)
 );
 CREATE TABLE IF NOT EXISTS `buchVorgang-Artikel` (
+  Idnr INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
   Typ VARCHAR(10) NOT NULL,
   Nummer INT NOT NULL,
   Id INT NOT NULL,
@@ -58,5 +59,5 @@ CREATE TABLE IF NOT EXISTS `buchVorgang-Artikel` (
   Bezeichnung VARCHAR(1000) NULL,
   Preis_Netto DECIMAL(18,4) NULL, Preis_Brutto DECIMAL(18,4) NULL,
   Mwst DECIMAL(18,4) NULL, MwstSatz DECIMAL(5,2) NULL,
-  PRIMARY KEY (Typ, Nummer, Id)
+  KEY (Typ, Nummer, Id)
 );

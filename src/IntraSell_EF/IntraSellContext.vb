@@ -34,7 +34,7 @@ Namespace Global.IntraSell_EF
                 .HasMany(Function(v) v.Positionen).WithRequired().HasForeignKey(Function(p) New With {Key p.Typ, Key p.Nummer})
             End With
             With modelBuilder.Entity(Of VorgangArtikel)()
-                .ToTable("buchVorgang-Artikel").HasKey(Function(p) New With {Key p.Typ, Key p.Nummer, Key p.Id})
+                .ToTable("buchVorgang-Artikel").HasKey(Function(p) p.Idnr)
                 .HasOptional(Function(p) p.Artikel).WithMany().HasForeignKey(Function(p) p.ArtNr)
             End With
             With modelBuilder.Entity(Of Artikel)()

@@ -1,8 +1,9 @@
 Namespace Global.IntraSell_EF
     ''' <summary>
-    ''' One line of an order. Id numbers the lines within the order.
+    ''' One line of an order. Id numbers the lines within the order; Idnr is the row's own key.
     ''' </summary>
     Public Class VorgangArtikel
+        Public Property Idnr As Integer
         Public Property Typ As String
         Public Property Nummer As Integer
         Public Property Id As Integer
