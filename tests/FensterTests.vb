@@ -107,7 +107,7 @@ Public Class FensterTests
         Dim f = Hauptfenster()
         Dialog(Sub() f.ButtonExcelImportieren.PerformClick(), Function(d) d.Text = "Open",
                Sub(d)
-                   d.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Path.GetFullPath("regeln.xlsx")
+                   d.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = Datei("regeln.xlsx")
                    d.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
                End Sub)
         Assert.Equal(2, f.DataGridViewRules.Rows.Count - 1)

@@ -69,6 +69,10 @@ Public Module TestDaten
         Return Zeilen(ModuleVersand.BerechneVersandKosten("AN", 2))
     End Function
 
+    Public Function Datei(name As String) As String
+        Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name)
+    End Function
+
     Public Function Hauptfenster() As VersandKostenTool
         Dim f As New VersandKostenTool
         f.Show()
