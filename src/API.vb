@@ -52,10 +52,10 @@ Public Class API
             anfrage.Response.StatusCode = 400
             antwort = ex.Message
         End Try
+        BeginInvoke(Sub() txtProtokoll.AppendText(body & vbCrLf & antwort & vbCrLf & vbCrLf))
         Dim bytes = System.Text.Encoding.UTF8.GetBytes(antwort)
         anfrage.Response.OutputStream.Write(bytes, 0, bytes.Length)
         anfrage.Response.Close()
-        BeginInvoke(Sub() txtProtokoll.AppendText(body & vbCrLf & antwort & vbCrLf & vbCrLf))
     End Sub
 
     Private Sub API_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
