@@ -158,6 +158,17 @@ Public Class VersandKostenTool
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Mono's grid never raises RowHeaderMouseDoubleClick, so there a double-click on a row header
+    ''' is handed on from here. On .NET the grid raises that event itself.
+    ''' </summary>
+    Private Sub DataGridViewRules_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles DataGridViewRules.MouseDoubleClick
+        Dim treffer = DataGridViewRules.HitTest(e.X, e.Y)
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso treffer.Type = DataGridViewHitTestType.RowHeader Then
+            DataGridViewRules_RowHeaderMouseDoubleClick(sender, New DataGridViewCellMouseEventArgs(-1, treffer.RowIndex, e.X, e.Y, e))
+        End If
+    End Sub
+
     Private Sub ButtonTest_Click(sender As Object, e As EventArgs)
 
         BerechneVersandFuerVorgang("AN", 2)

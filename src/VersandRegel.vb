@@ -23,10 +23,6 @@ Public Class VersandRegel
         ' Values are written to the instance this context tracks, found by key, so SaveChanges
         ' updates that row.
         objToSave = context.ArtikelVertriebskosten.Find(editObject.TKId)
-      Else
-        ' The new rule is added first and filled in afterwards; SaveChanges stores the values set
-        ' below.
-        context.ArtikelVertriebskosten.Add(objToSave)
       End If
 
       ' Empty text clears the limit. Text that does not parse leaves the stored value as it was.
@@ -112,6 +108,9 @@ Public Class VersandRegel
         objToSave.UmsatzBis = Nothing
       End If
 
+      ' A new rule goes into the context only once it is filled, so an error above leaves nothing
+      ' there for a later SaveChanges to store.
+      If editObject Is Nothing Then context.ArtikelVertriebskosten.Add(objToSave)
       context.SaveChanges()
       ' The dialog closes only after a successful save and stays open with its input after an
       ' error.

@@ -43,9 +43,11 @@ Public Class FensterTests
     End Sub
 
     Private Shared Sub Doppelklick(f As VersandKostenTool, zeile As Integer, handlung As Action(Of VersandRegel))
-        Dim ereignis = GetType(DataGridView).GetMethod("OnRowHeaderMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance)
-        Dim maus As New DataGridViewCellMouseEventArgs(-1, zeile, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0))
-        Dialog(Sub() ereignis.Invoke(f.DataGridViewRules, {maus}), Function(d) TypeOf d Is VersandRegel, Sub(d) handlung(d))
+        Dim grid = f.DataGridViewRules
+        Dim ereignis = GetType(DataGridView).GetMethod("OnMouseDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim y = grid.GetRowDisplayRectangle(zeile, False).Top + grid.RowTemplate.Height \ 2
+        Dim maus As New MouseEventArgs(MouseButtons.Left, 2, grid.RowHeadersWidth \ 2, y, 0)
+        Dialog(Sub() ereignis.Invoke(grid, {maus}), Function(d) TypeOf d Is VersandRegel, Sub(d) handlung(d))
     End Sub
 
     <Fact>
@@ -80,10 +82,12 @@ Public Class FensterTests
                               m.Close()
                           End Sub)
                    Assert.True(d.Visible)
-                   d.Close()
+                   DirectCast(d, VersandRegel).txtVersandpreis.Text = "6.80"
+                   DirectCast(d, VersandRegel).btnSpeichern.PerformClick()
                End Sub)
         Assert.Equal("Versandregel", meldung)
-        Assert.Equal(0, Anzahl("1"))
+        Assert.Equal(1, Anzahl("1"))
+        Assert.Equal(1, Anzahl("Methode='Ohne Preis' AND FixeKosten=6.8 AND Typ='POST'"))
         f.Close()
     End Sub
 
