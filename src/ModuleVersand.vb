@@ -88,16 +88,16 @@ Public Module ModuleVersand
         Next
         Dim versandKosten As New List(Of ArtikelVertriebskosten)
         'Überprüfen ob Paketdienst überhaupt dieses Land beliefert
+        If alleVers.Count = 0 Then
+            Dim VKFehler = New ArtikelVertriebskosten
+            VKFehler.Methode = $"Kein Versand mit Destination {ziel_Land} und Kundengruppe {kunde_Gruppe} möglich!"
+            versandKosten.Add(VKFehler)
+            Return versandKosten
+        End If
         For Each vers In alleVers
             Dim gesamtGewicht As Decimal = 0
             Dim gesamtVolumen As Decimal = 0
             Dim paketVk = alleVk.Where(Function(vk) vk.Typ = vers).Select(Function(vk) vk).ToList
-            If paketVk.Count = 0 Then
-                Dim VKFehler = New ArtikelVertriebskosten
-                VKFehler.Methode = $"Kein Versand mit Destination {ziel_Land} und Kundengruppe {kunde_Gruppe} möglich!"
-                versandKosten.Add(VKFehler)
-                Return versandKosten
-            End If
             For Each pos In vorgang.Positionen
                 If Not pos.Artikel Is Nothing Then
                     Dim volumen As Decimal?
@@ -117,7 +117,7 @@ Public Module ModuleVersand
                         ' Once a full parcel is reached, the weight checked is one full
                         ' parcel's, not one article's. For example, Gewicht 2 with a maximum
                         ' of 5 and Stk 12 gives 10.
-                        If stk >= pos.Artikel.MaximalStkJePaket Then
+                        If pos.Artikel.MaximalStkJePaket > 0 AndAlso stk >= pos.Artikel.MaximalStkJePaket Then
                             gewicht = pos.Artikel.MaximalStkJePaket * pos.Artikel.Gewicht
                         End If
                         ' Only own-parcel rules apply, and only when the article fills a
@@ -135,10 +135,9 @@ Public Module ModuleVersand
                             paketanzahl = Convert.ToInt32(pos.Stk)
                             If pos.Artikel.MaximalStkJePaket > 0 Then
                                 ' This gives one parcel per started MaximalStkJePaket. For
-                                ' example, Stk 12 with a maximum of 5 gives CInt(2.89) = 3,
-                                ' and Stk 10 gives CInt(2.49) = 2. A remainder under about
-                                ' 0.01 of a parcel rounds down.
-                                paketanzahl = CInt(0.49 + pos.Stk / pos.Artikel.MaximalStkJePaket)
+                                ' example, Stk 12 with a maximum of 5 gives 3, and Stk 10
+                                ' gives 2.
+                                paketanzahl = CInt(Math.Ceiling(pos.Stk / pos.Artikel.MaximalStkJePaket.Value))
                             End If
                             For i = 1 To paketanzahl
                                 Dim bestVk = weightVk.First.Copy
@@ -438,6 +437,7 @@ Public Module ModuleVersand
         Dim c As New MySqlCommand("select ArtNr from grArtikel where EAN like 'V' union select artnr from grArtikel")
         c.Connection = conn
         Dim ArtNr As Object = c.ExecuteScalar
+        conn.Close()
         Dim ziel_Land As String
         If Not IsNothing(Vorgang.Lieferadresse) Then
             ziel_Land = Vorgang.Lieferadresse.Land.Iso2

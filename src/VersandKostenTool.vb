@@ -76,6 +76,8 @@ Public Class VersandKostenTool
             ParentBindingNavigator.BindingSource = ArtikelBindingSource
 
             DataGridViewRules.DataSource = ArtikelBindingSource
+            ' The grid shows rules now, not calculated costs, so there is nothing to book.
+            ButtonBerechnungÜbernehmen.Enabled = False
             SpaltenBreitenAnpassen()
         Catch ex As Exception
             HandleAppError(ex, Nothing, False)
@@ -124,11 +126,12 @@ Public Class VersandKostenTool
 
     ''' <summary>
     ''' The Übernehmen button is enabled only here, after the result is bound, so vorgang is always
-    ''' set when that button runs. If an exception occurs before that point, the button keeps its
-    ''' previous state.
+    ''' set when that button runs. If an exception occurs before that point, the button stays
+    ''' disabled.
     ''' </summary>
     Friend Sub BerechneVersandFuerVorgang(typ As String, nummer As Integer)
         Try
+            ButtonBerechnungÜbernehmen.Enabled = False
             vorgang = New VorgangInBearbeitung(typ, nummer)
             Dim liste_beste_versand As List(Of ArtikelVertriebskosten)
             liste_beste_versand = ModuleVersand.BerechneVersandKosten(typ, nummer)
@@ -276,10 +279,11 @@ Public Class VersandKostenTool
             BerechneVersandFuerVorgang(sendCmd.Typ, sendCmd.Nummer)
 
             ' A fresh VorgangInBearbeitung is built here, so the vorgang field set by the
-            ' calculation is not used.
+            ' calculation is not used. A failed calculation leaves the button disabled and
+            ' nothing is booked.
             Dim version As New VorgangInBearbeitung(sendCmd.Typ, sendCmd.Nummer)
 
-            ModuleVersand.BerechnungUebernehmen(version, ArtikelBindingSource.DataSource)
+            If ButtonBerechnungÜbernehmen.Enabled Then ModuleVersand.BerechnungUebernehmen(version, ArtikelBindingSource.DataSource)
 
         Catch ex As Exception
             HandleAppError(ex, Nothing, False)

@@ -58,4 +58,15 @@ Public Class ApiTests
         Sende(Anfrage, status)
         Assert.Equal(200, status)
     End Sub
+
+    <Fact>
+    Public Sub Requests_LeaveNoConnectionOpen()
+        Dim status As Integer
+        Dim verbindungen = "SELECT COUNT(*) FROM information_schema.PROCESSLIST WHERE USER='intrasell'"
+        Sende(Anfrage, status)
+        Dim vorher = CInt(Sql(verbindungen))
+        Sende(Anfrage, status)
+        Sende(Anfrage, status)
+        Assert.Equal(vorher, CInt(Sql(verbindungen)))
+    End Sub
 End Class

@@ -41,6 +41,8 @@ Public Class BerechnungTests
         eigen.EigenesPaket = True : eigen.MaxGurtMass = 300 : eigen.MaxLaenge = 100 : eigen.MaxVolumen = 100
         Speichere(Regel("POST", "Post", 5), eigen)
         Assert.Equal(String.Join("|", Enumerable.Repeat("Post Sperrgut 1 Paket für Artikel K30=9.00", 3)), Berechne())
+        Sql("UPDATE grArtikel SET Gewicht=0.2, MaximalStkJePaket=100; UPDATE `buchVorgang-Artikel` SET Stk=201")
+        Assert.Equal(String.Join("|", Enumerable.Repeat("Post Sperrgut 1 Paket für Artikel K30=9.00", 3)), Berechne())
     End Sub
 
     <Fact>
@@ -93,6 +95,8 @@ Public Class BerechnungTests
         Artikel("20,'P20','Paket',NULL,NULL,NULL,20,NULL,24")
         Speichere(Regel("POST", "Post", 5, 0, 10))
         Assert.Equal("Kein Versand für Methode POST mit Destination AT und Gewicht 20.00000000 möglich!=0.00", Berechne())
+        Sql("UPDATE `grArtikel-Vertriebskosten` SET Destination='DE'")
+        Assert.Equal("Kein Versand mit Destination AT und Kundengruppe 2a möglich!=0.00", Berechne())
     End Sub
 
     <Fact>

@@ -32,6 +32,20 @@ Public Class BuchungTests
         Assert.True(f.ButtonBerechnungÜbernehmen.Enabled)
         Assert.Equal(Einmal & " / 51.7000 10.3400 62.0400", Gebucht())
         Assert.Equal("REQ_VORGANG_UBERNAHME AN 2" & Environment.NewLine & "Update_Vorgang AN 2" & Environment.NewLine, ausgabe.ToString())
+        f.txtFilterMethode.Text = "Post"
+        Assert.False(f.ButtonBerechnungÜbernehmen.Enabled)
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub MenuTestberechnung_CalculationFails_ShowsTheError_BooksNothing()
+        Neu("10, 2, 20")
+        Artikel("10,'4711','Buch',30,20,5,2,10,24")
+        Dim ohneMaxVolumen = Regel("POST", "Post", 5.5D) : ohneMaxVolumen.MaxVolumen = Nothing
+        Speichere(ohneMaxVolumen)
+        Dim f = Hauptfenster()
+        Dialog(Sub() f.TestberechnungÜbernahmeToolStripMenuItem.PerformClick(), AddressOf IstMeldung, Sub(m) m.Close())
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM `buchVorgang-Artikel` WHERE Id >= 100")))
         f.Close()
     End Sub
 
