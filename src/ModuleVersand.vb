@@ -56,7 +56,7 @@ Public Module ModuleVersand
         Dim alleVk = context.ArtikelVertriebskosten.ToList.
             Where(Function(v) (Not v.Destination Is Nothing AndAlso v.Destination.Contains(ziel_Land)) AndAlso
             (v.PlzVon Is Nothing OrElse String.IsNullOrEmpty(v.PlzVon) OrElse (plz >= v.PlzVon AndAlso plz <= v.PlzBis)) AndAlso
-            (v.Kundengruppe Is Nothing OrElse v.Kundengruppe.Contains(kunde_Gruppe) OrElse v.Kundengruppe = "" OrElse v.Kundengruppe = "*")).Select(Function(v) v).ToList
+            (v.Kundengruppe Is Nothing OrElse v.Kundengruppe.Contains(kunde_Gruppe) OrElse v.Kundengruppe = "" OrElse v.Kundengruppe = "*")).ToList
 
         Dim vorgangsArtikel As New List(Of VorgangArtikel)
         For Each pos In vorgang.Positionen
@@ -65,7 +65,6 @@ Public Module ModuleVersand
                 ' Each component gets pos.Stk times its count in the set, so 2 sets of 3 give
                 ' 6.
                 For Each ar In pos.Artikel.Sets
-                    Dim a As Artikel = ArtikelRepository.LadeArtikel(context, ar.UnterArtNr)
                     Dim va As New VorgangArtikel
                     va.ArtNr = ar.UnterArtNr
                     va.Artikel = ArtikelRepository.LadeArtikel(context, ar.UnterArtNr)
@@ -97,7 +96,7 @@ Public Module ModuleVersand
         For Each vers In alleVers
             Dim gesamtGewicht As Decimal = 0
             Dim gesamtVolumen As Decimal = 0
-            Dim paketVk = alleVk.Where(Function(vk) vk.Typ = vers).Select(Function(vk) vk).ToList
+            Dim paketVk = alleVk.Where(Function(vk) vk.Typ = vers).ToList
             For Each pos In vorgang.Positionen
                 If Not pos.Artikel Is Nothing Then
                     Dim volumen As Decimal?
@@ -113,11 +112,10 @@ Public Module ModuleVersand
                         volumen = pos.Artikel.L * pos.Artikel.B * pos.Artikel.H
                         Dim volumenInLiter As Decimal? = volumen / 1000
                         Dim gewicht As Decimal? = pos.Artikel.Gewicht
-                        Dim stk As Decimal = pos.Stk
                         ' Once a full parcel is reached, the weight checked is one full
                         ' parcel's, not one article's. For example, Gewicht 2 with a maximum
                         ' of 5 and Stk 12 gives 10.
-                        If pos.Artikel.MaximalStkJePaket > 0 AndAlso stk >= pos.Artikel.MaximalStkJePaket Then
+                        If pos.Artikel.MaximalStkJePaket > 0 AndAlso pos.Stk >= pos.Artikel.MaximalStkJePaket Then
                             gewicht = pos.Artikel.MaximalStkJePaket * pos.Artikel.Gewicht
                         End If
                         ' Only own-parcel rules apply, and only when the article fills a
@@ -129,10 +127,9 @@ Public Module ModuleVersand
                             (v.GewichtVon <= gewicht And gewicht <= v.GewichtBis) And
                             ((pos.Artikel.MaximalStkJePaket > 0 And pos.Stk >= pos.Artikel.MaximalStkJePaket) Or pos.Artikel.Bezeichnung.Contains("°")) And
                             v.EigenesPaket
-                        ).Select(Function(v) v).OrderBy(Function(v) v.FixeKosten).ToList
+                        ).OrderBy(Function(v) v.FixeKosten).ToList
                         If weightVk.Any Then
-                            Dim paketanzahl = 1
-                            paketanzahl = Convert.ToInt32(pos.Stk)
+                            Dim paketanzahl = Convert.ToInt32(pos.Stk)
                             If pos.Artikel.MaximalStkJePaket > 0 Then
                                 ' This gives one parcel per started MaximalStkJePaket. For
                                 ' example, Stk 12 with a maximum of 5 gives 3, and Stk 10
@@ -179,13 +176,13 @@ Public Module ModuleVersand
                                 Function(v) (v.MinLaenge <= pos.Artikel.L Or v.MinLaenge Is Nothing) And v.MaxLaenge >= pos.Artikel.L And
                                 (v.MinVolumen <= volumenInLiter Or v.MinVolumen Is Nothing) And v.MaxVolumen >= volumenInLiter And
                                 v.Zuschlag
-                            ).Select(Function(v) v).OrderBy(Function(v) v.FixeKosten).ToList
+                            ).OrderBy(Function(v) v.FixeKosten).ToList
                             If zuschlagLaenge.Any Then
                                 Dim zuschlagVk = zuschlagLaenge.First.Copy
                                 ' versandKosten holds the lines of every carrier handled so
                                 ' far. A surcharge whose TKId is already in it is therefore
                                 ' never added a second time, even for another article.
-                                Dim vorhanden = versandKosten.Where(Function(x) x.TKId = zuschlagVk.TKId).Select(Function(x) x)
+                                Dim vorhanden = versandKosten.Where(Function(x) x.TKId = zuschlagVk.TKId)
                                 If Not vorhanden.Any Then
                                     zuschlagVk.Methode &= " 1 Zuschlag für Artikel " & pos.Artikel.EAN & " wegen Überlänge " & pos.Artikel.L
                                     versandKosten.Add(zuschlagVk)
@@ -206,7 +203,7 @@ Public Module ModuleVersand
                 Dim paketGew = paketVk.Where(
                     Function(v) v.GewichtVon <= gesamtGewicht And gesamtGewicht <= v.GewichtBis And gesamtVolumen < v.MaxVolumen And
                     v.MinLaenge Is Nothing And (Not v.Zuschlag Or v.Zuschlag Is Nothing)
-                ).Select(Function(v) v).OrderBy(Function(v) v.FixeKosten).ToList
+                ).OrderBy(Function(v) v.FixeKosten).ToList
                 If paketGew.Any Then
                     Dim bestVk = paketGew.First.Copy
                     bestVk.Methode &= " 1 Paket je Kg " & Math.Round(gesamtGewicht, 3)
@@ -221,7 +218,7 @@ Public Module ModuleVersand
                 Dim maxGewIndex = paketVk.Where(
                 Function(v) v.GewichtVon <= MAX_PARCEL_WEIGHT And MAX_PARCEL_WEIGHT <= v.GewichtBis And
                 v.MinLaenge Is Nothing And (Not v.Zuschlag Or v.Zuschlag Is Nothing)
-                ).Select(Function(v) v).OrderBy(Function(v) v.FixeKosten).ToList
+                ).OrderBy(Function(v) v.FixeKosten).ToList
                 If maxGewIndex.Any Then
                     Dim bestVk = maxGewIndex.First.Copy
                     bestVk.Methode &= " 1 Paket je Max Kg " & MAX_PARCEL_WEIGHT
@@ -233,7 +230,7 @@ Public Module ModuleVersand
                 Dim pakWeight = paketVk.Where(
                     Function(v) v.GewichtVon <= gesamtGewicht And gesamtGewicht <= v.GewichtBis And
                     v.MinLaenge Is Nothing And (Not v.Zuschlag Or v.Zuschlag Is Nothing)
-                ).Select(Function(v) v).OrderBy(Function(v) v.FixeKosten).ToList
+                ).OrderBy(Function(v) v.FixeKosten).ToList
                 If pakWeight.Any Then
                     Dim bestVk = pakWeight.First.Copy
                     bestVk.Methode &= " 1 Paket je Kg " & Math.Round(gesamtGewicht, 3)
@@ -257,7 +254,7 @@ Public Module ModuleVersand
                 (v.GewichtVon Is Nothing OrElse v.GewichtVon <= 0) And
                 (v.GewichtBis Is Nothing OrElse v.GewichtBis <= 0) And
                 v.Zuschlag And Not v.EigenesPaket
-                ).Select(Function(v) v).OrderBy(Function(v) v.FixeKosten).ToList
+                ).OrderBy(Function(v) v.FixeKosten).ToList
                 If allUmsatz.Any Then
                     Dim bestVk = allUmsatz.First.Copy
                     versandKosten.Add(bestVk)
@@ -280,7 +277,7 @@ Public Module ModuleVersand
     Public Function AlternativeVersandkostenGruppieren(detailierteVK As List(Of ArtikelVertriebskosten)) As List(Of ArtikelVertriebskosten)
         Dim alternativeVK As New List(Of ArtikelVertriebskosten)
         For Each vk In detailierteVK
-            Dim vkAlt = alternativeVK.Where(Function(p) p.Typ = vk.Typ).Select(Function(p) p).FirstOrDefault
+            Dim vkAlt = alternativeVK.Where(Function(p) p.Typ = vk.Typ).FirstOrDefault
             If vkAlt Is Nothing Then
                 vkAlt = New ArtikelVertriebskosten
                 vkAlt.Typ = vk.Typ
@@ -461,9 +458,7 @@ Public Module ModuleVersand
     ''' Lieferadresse and no PLZ, so only the country and price list select rules.
     ''' </summary>
     Public Function ConvertToVorgang(command As String) As Vorgang
-        Dim jcommand As String = command
-        Dim jobj As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.JsonConvert.DeserializeObject(jcommand)("order")
-        Dim connString = settings.Read("intrasell_daten_2_ConnectionString")
+        Dim jobj As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.JsonConvert.DeserializeObject(command)("order")
         ' This local context is separate from the module-level one used by the calculation.
         Dim context As New IntraSellContext(connString)
         Dim neueBestellung2 As New Vorgang
