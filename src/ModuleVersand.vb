@@ -215,12 +215,12 @@ Public Module ModuleVersand
             ' priced at the end. For example, 75 gives two parcels of 30 and one of 15. The 30
             ' is taken off even when no rule matched.
             While gesamtGewicht - MAX_PARCEL_WEIGHT > 0
-                Dim maxGewIndex = paketVk.Where(
+                Dim maxGewVk = paketVk.Where(
                 Function(v) v.GewichtVon <= MAX_PARCEL_WEIGHT And MAX_PARCEL_WEIGHT <= v.GewichtBis And
                 v.MinLaenge Is Nothing And (Not v.Zuschlag Or v.Zuschlag Is Nothing)
                 ).OrderBy(Function(v) v.FixeKosten).ToList
-                If maxGewIndex.Any Then
-                    Dim bestVk = maxGewIndex.First.Copy
+                If maxGewVk.Any Then
+                    Dim bestVk = maxGewVk.First.Copy
                     bestVk.Methode &= " 1 Paket je Max Kg " & MAX_PARCEL_WEIGHT
                     versandKosten.Add(bestVk)
                 End If
@@ -376,10 +376,10 @@ Public Module ModuleVersand
         If ArtNr Is Nothing Then
             ArtNr = 1
         End If
-        Dim cp As Integer = 0
-        Dim gNp As Decimal
-        Dim gM As Decimal
-        Dim gB As Decimal
+        Dim zeile As Integer = 0
+        Dim summeNetto As Decimal
+        Dim summeMwst As Decimal
+        Dim summeBrutto As Decimal
         For Each va In list
             ' Each fixed cost is turned into net, VAT and gross for this customer and
             ' destination, priced as the shipping article.
@@ -390,7 +390,7 @@ Public Module ModuleVersand
             c2.Connection = conn
             ' Line ids count up from 100 within this call, so the first booked line is 100,
             ' the next 101.
-            c2.Parameters.AddWithValue("Id", 100 + cp)
+            c2.Parameters.AddWithValue("Id", 100 + zeile)
             c2.Parameters.AddWithValue("Typ", Vorgang.Typ)
             c2.Parameters.AddWithValue("Nummer", Vorgang.Nummer)
             c2.Parameters.AddWithValue("ArtNr", ArtNr)
@@ -401,19 +401,19 @@ Public Module ModuleVersand
             c2.Parameters.AddWithValue("Mwst", price.Mwst)
             c2.Parameters.AddWithValue("MwstSatz", price.MwstSatz)
             c2.ExecuteNonQuery()
-            gNp += price.NettoPreis
-            gM += price.Mwst
-            gB += price.BruttoPreis
-            cp += 1
+            summeNetto += price.NettoPreis
+            summeMwst += price.Mwst
+            summeBrutto += price.BruttoPreis
+            zeile += 1
         Next
         ' Totals are increased, not recalculated, so booking the same list twice adds the
         ' lines and sums twice.
         Dim commandSumme = "update `buchVorgang` set Summe=Summe+@Summe, SummeMwst=SummeMwst+@SummeMwst, SummeBrutto=SummeBrutto+@SummeBrutto  Where Nummer=@Nummer and Typ=@Typ"
         Dim c3 As New MySqlCommand(commandSumme)
         c3.Connection = conn
-        c3.Parameters.AddWithValue("Summe", gNp)
-        c3.Parameters.AddWithValue("SummeMwst", gM)
-        c3.Parameters.AddWithValue("SummeBrutto", gB)
+        c3.Parameters.AddWithValue("Summe", summeNetto)
+        c3.Parameters.AddWithValue("SummeMwst", summeMwst)
+        c3.Parameters.AddWithValue("SummeBrutto", summeBrutto)
         c3.Parameters.AddWithValue("Typ", Vorgang.Typ)
         c3.Parameters.AddWithValue("Nummer", Vorgang.Nummer)
         c3.ExecuteNonQuery()
@@ -461,17 +461,17 @@ Public Module ModuleVersand
         Dim jobj As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.JsonConvert.DeserializeObject(command)("order")
         ' This local context is separate from the module-level one used by the calculation.
         Dim context As New IntraSellContext(connString)
-        Dim neueBestellung2 As New Vorgang
-        neueBestellung2.Woher = jobj("quote_id")
-        neueBestellung2.Kunde = New Adresse_
-        neueBestellung2.Kunde.Land = New Land
-        neueBestellung2.Kunde.Land.Iso2 = jobj("kunde")("lieferland")("iso2")
-        neueBestellung2.Kunde.Settings = New List(Of AdresseSettings)
-        neueBestellung2.Kunde.Settings.Add(New AdresseSettings)
+        Dim neueBestellung As New Vorgang
+        neueBestellung.Woher = jobj("quote_id")
+        neueBestellung.Kunde = New Adresse_
+        neueBestellung.Kunde.Land = New Land
+        neueBestellung.Kunde.Land.Iso2 = jobj("kunde")("lieferland")("iso2")
+        neueBestellung.Kunde.Settings = New List(Of AdresseSettings)
+        neueBestellung.Kunde.Settings.Add(New AdresseSettings)
         ' The price list serves as both Kundengruppe and Preisliste.
-        neueBestellung2.Kunde.Settings.FirstOrDefault.Kundengruppe = jobj("kunde")("preisliste")
-        neueBestellung2.Kunde.Settings.FirstOrDefault.Preisliste = jobj("kunde")("preisliste")
-        neueBestellung2.Positionen = New List(Of VorgangArtikel)
+        neueBestellung.Kunde.Settings.FirstOrDefault.Kundengruppe = jobj("kunde")("preisliste")
+        neueBestellung.Kunde.Settings.FirstOrDefault.Preisliste = jobj("kunde")("preisliste")
+        neueBestellung.Positionen = New List(Of VorgangArtikel)
         For Each pos In jobj("positionen")
             Dim posA As New VorgangArtikel
             Dim ean = pos("ean")
@@ -485,8 +485,8 @@ Public Module ModuleVersand
             posA.Stk = pos("stk")
             posA.Preis_Netto = pos("preis_netto")
             posA.Preis_Brutto = pos("preis_brutto")
-            neueBestellung2.Positionen.Add(posA)
+            neueBestellung.Positionen.Add(posA)
         Next
-        Return neueBestellung2
+        Return neueBestellung
     End Function
 End Module
