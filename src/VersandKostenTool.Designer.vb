@@ -36,7 +36,7 @@ Partial Class VersandKostenTool
         Me.Label3 = New System.Windows.Forms.Label()
         Me.txtFilterKundengruppe = New System.Windows.Forms.TextBox()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
-        Me.ButtonHile = New System.Windows.Forms.Button()
+        Me.ButtonHilfe = New System.Windows.Forms.Button()
         Me.btnMagentoAPI = New System.Windows.Forms.Button()
         Me.ButtonExcelImportieren = New System.Windows.Forms.Button()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
@@ -163,16 +163,16 @@ Partial Class VersandKostenTool
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "Filter"
         '
-        'ButtonHile
+        'ButtonHilfe
         '
-        Me.ButtonHile.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.ButtonHile.Location = New System.Drawing.Point(856, 55)
-        Me.ButtonHile.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
-        Me.ButtonHile.Name = "ButtonHile"
-        Me.ButtonHile.Size = New System.Drawing.Size(139, 35)
-        Me.ButtonHile.TabIndex = 105
-        Me.ButtonHile.Text = "Hilfe"
-        Me.ButtonHile.UseVisualStyleBackColor = True
+        Me.ButtonHilfe.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.ButtonHilfe.Location = New System.Drawing.Point(856, 55)
+        Me.ButtonHilfe.Margin = New System.Windows.Forms.Padding(4, 5, 4, 5)
+        Me.ButtonHilfe.Name = "ButtonHilfe"
+        Me.ButtonHilfe.Size = New System.Drawing.Size(139, 35)
+        Me.ButtonHilfe.TabIndex = 105
+        Me.ButtonHilfe.Text = "Hilfe"
+        Me.ButtonHilfe.UseVisualStyleBackColor = True
         '
         'btnMagentoAPI
         '
@@ -225,7 +225,7 @@ Partial Class VersandKostenTool
         Me.ClientSize = New System.Drawing.Size(1008, 761)
         Me.Controls.Add(Me.ButtonExcelImportieren)
         Me.Controls.Add(Me.btnMagentoAPI)
-        Me.Controls.Add(Me.ButtonHile)
+        Me.Controls.Add(Me.ButtonHilfe)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.ButtonBerechnungÜbernehmen)
         Me.Controls.Add(Me.ButtonSpeichern)
@@ -245,7 +245,7 @@ Partial Class VersandKostenTool
         Me.Controls.SetChildIndex(Me.ButtonBerechnungÜbernehmen, 0)
         Me.Controls.SetChildIndex(Me.GroupBox1, 0)
         Me.Controls.SetChildIndex(Me.ButtonSchliessen, 0)
-        Me.Controls.SetChildIndex(Me.ButtonHile, 0)
+        Me.Controls.SetChildIndex(Me.ButtonHilfe, 0)
         Me.Controls.SetChildIndex(Me.btnMagentoAPI, 0)
         Me.Controls.SetChildIndex(Me.ButtonExcelImportieren, 0)
         CType(Me.DataGridViewRules, System.ComponentModel.ISupportInitialize).EndInit()
@@ -271,7 +271,7 @@ Partial Class VersandKostenTool
     Friend WithEvents Label3 As Label
     Friend WithEvents txtFilterKundengruppe As TextBox
     Friend WithEvents GroupBox1 As GroupBox
-    Friend WithEvents ButtonHile As Button
+    Friend WithEvents ButtonHilfe As Button
     Friend WithEvents btnMagentoAPI As Button
     Friend WithEvents ButtonExcelImportieren As Button
     Friend WithEvents MenuStrip1 As MenuStrip

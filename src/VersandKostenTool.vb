@@ -87,12 +87,11 @@ Public Class VersandKostenTool
     Private Sub SpaltenBreitenAnpassen()
         Try
 
-            For Each o As Object In DataGridViewRules.Columns
-                Dim header As DataGridViewColumn = DirectCast(o, DataGridViewColumn)
+            For Each spalte As DataGridViewColumn In DataGridViewRules.Columns
 
                 ' Columns are matched by header text. Destination, Kundengruppe and Notiz keep
                 ' their default width, and every other column is sized to its cell content.
-                If header.HeaderText <> "Destination" AndAlso header.HeaderText <> "Kundengruppe" AndAlso header.HeaderText <> "Notiz" Then header.AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCellsExceptHeader
+                If spalte.HeaderText <> "Destination" AndAlso spalte.HeaderText <> "Kundengruppe" AndAlso spalte.HeaderText <> "Notiz" Then spalte.AutoSizeMode = DataGridViewAutoSizeColumnMode.AllCellsExceptHeader
 
             Next
         Catch ex As Exception
@@ -191,7 +190,7 @@ Public Class VersandKostenTool
 
     End Sub
 
-    Private Sub txtFilter_TextChanged(sender As Object, e As EventArgs) Handles txtFilterDestination.TextChanged
+    Private Sub txtFilterDestination_TextChanged(sender As Object, e As EventArgs) Handles txtFilterDestination.TextChanged
         LoadData()
     End Sub
 
@@ -212,7 +211,7 @@ Public Class VersandKostenTool
         LoadData()
     End Sub
 
-    Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles txtFilterKundengruppe.TextChanged
+    Private Sub txtFilterKundengruppe_TextChanged(sender As Object, e As EventArgs) Handles txtFilterKundengruppe.TextChanged
         LoadData()
     End Sub
 
@@ -224,7 +223,7 @@ Public Class VersandKostenTool
 
     End Sub
 
-    Private Sub ButtonHile_Click(sender As Object, e As EventArgs) Handles ButtonHile.Click
+    Private Sub ButtonHilfe_Click(sender As Object, e As EventArgs) Handles ButtonHilfe.Click
         Try
             ' The relative name is resolved against the working directory and opened with the
             ' program associated with .html files.
@@ -281,9 +280,9 @@ Public Class VersandKostenTool
             ' A fresh VorgangInBearbeitung is built here, so the vorgang field set by the
             ' calculation is not used. A failed calculation leaves the button disabled and
             ' nothing is booked.
-            Dim version As New VorgangInBearbeitung(sendCmd.Typ, sendCmd.Nummer)
+            Dim uebernahmeVorgang As New VorgangInBearbeitung(sendCmd.Typ, sendCmd.Nummer)
 
-            If ButtonBerechnungÜbernehmen.Enabled Then ModuleVersand.BerechnungUebernehmen(version, ArtikelBindingSource.DataSource)
+            If ButtonBerechnungÜbernehmen.Enabled Then ModuleVersand.BerechnungUebernehmen(uebernahmeVorgang, ArtikelBindingSource.DataSource)
 
         Catch ex As Exception
             HandleAppError(ex, Nothing, False)

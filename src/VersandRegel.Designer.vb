@@ -35,7 +35,7 @@ Partial Class VersandRegel
     Me.txtVersandpreis = New System.Windows.Forms.TextBox()
     Me.btnSpeichern = New System.Windows.Forms.Button()
     Me.Label6 = New System.Windows.Forms.Label()
-    Me.lblArtikeln = New System.Windows.Forms.Label()
+    Me.lblMaxGurtmasse = New System.Windows.Forms.Label()
     Me.txtMaxGurtmasse = New System.Windows.Forms.TextBox()
     Me.Label7 = New System.Windows.Forms.Label()
     Me.Label8 = New System.Windows.Forms.Label()
@@ -202,15 +202,15 @@ Partial Class VersandRegel
     Me.Label6.TabIndex = 11
     Me.Label6.Text = "bis"
     '
-    'lblArtikeln
+    'lblMaxGurtmasse
     '
-    Me.lblArtikeln.AutoSize = true
-    Me.lblArtikeln.Location = New System.Drawing.Point(7, 174)
-    Me.lblArtikeln.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
-    Me.lblArtikeln.Name = "lblArtikeln"
-    Me.lblArtikeln.Size = New System.Drawing.Size(106, 20)
-    Me.lblArtikeln.TabIndex = 13
-    Me.lblArtikeln.Text = "Max Gurtmaß"
+    Me.lblMaxGurtmasse.AutoSize = true
+    Me.lblMaxGurtmasse.Location = New System.Drawing.Point(7, 174)
+    Me.lblMaxGurtmasse.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
+    Me.lblMaxGurtmasse.Name = "lblMaxGurtmasse"
+    Me.lblMaxGurtmasse.Size = New System.Drawing.Size(106, 20)
+    Me.lblMaxGurtmasse.TabIndex = 13
+    Me.lblMaxGurtmasse.Text = "Max Gurtmaß"
     '
     'txtMaxGurtmasse
     '
@@ -351,7 +351,7 @@ Partial Class VersandRegel
     Me.Suchkriterien.Controls.Add(Me.Label6)
     Me.Suchkriterien.Controls.Add(Me.txtMaxGurtmasse)
     Me.Suchkriterien.Controls.Add(Me.Label7)
-    Me.Suchkriterien.Controls.Add(Me.lblArtikeln)
+    Me.Suchkriterien.Controls.Add(Me.lblMaxGurtmasse)
     Me.Suchkriterien.Location = New System.Drawing.Point(21, 59)
     Me.Suchkriterien.Name = "Suchkriterien"
     Me.Suchkriterien.Size = New System.Drawing.Size(776, 335)
@@ -744,7 +744,7 @@ End Sub
   Friend WithEvents txtVersandpreis As TextBox
   Friend WithEvents btnSpeichern As Button
   Friend WithEvents Label6 As Label
-  Friend WithEvents lblArtikeln As Label
+  Friend WithEvents lblMaxGurtmasse As Label
   Friend WithEvents txtMaxGurtmasse As TextBox
   Friend WithEvents Label7 As Label
   Friend WithEvents Label8 As Label

@@ -193,11 +193,11 @@ Public Class VersandRegel
 
   End Sub
 
-  Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles txtUmsatzBis.TextChanged
+  Private Sub txtUmsatzBis_TextChanged(sender As Object, e As EventArgs) Handles txtUmsatzBis.TextChanged
 
   End Sub
 
-  Private Sub TextBox1_TextChanged(sender As Object, e As EventArgs) Handles txtUmsatzVon.TextChanged
+  Private Sub txtUmsatzVon_TextChanged(sender As Object, e As EventArgs) Handles txtUmsatzVon.TextChanged
 
   End Sub
 End Class

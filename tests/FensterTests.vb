@@ -129,7 +129,7 @@ Public Class FensterTests
         Process.Start("chmod", "+x " & browser).WaitForExit()
         Environment.SetEnvironmentVariable("BROWSER", browser)
         Dim f = Hauptfenster()
-        f.ButtonHile.PerformClick()
+        f.ButtonHilfe.PerformClick()
         For i = 1 To 50
             If File.Exists(geoeffnet) Then Exit For
             Threading.Thread.Sleep(100)
