@@ -1,4 +1,3 @@
-Imports System.Data.OleDb
 Imports IntraSell_DLL
 Imports IntraSell_EF
 Imports ExcelDataReader

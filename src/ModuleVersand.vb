@@ -1,5 +1,4 @@
 Imports System.Data.Entity
-Imports System.Data.SqlClient
 Imports IntraSell_DLL
 Imports IntraSell_EF
 Imports IntraSell_MQTT

@@ -1,5 +1,4 @@
 Imports System.Data.Entity
-Imports System.Drawing.Text
 Imports System.IO
 Imports IntraSell_DLL
 Imports IntraSell_EF
