@@ -52,6 +52,9 @@ Public Class VersandKostenTool
             Dim filterMethode As String = txtFilterMethode.Text
 
             Dim liste_alle_versandregeln As List(Of ArtikelVertriebskosten)
+            ' The blank rule that the grid added when the cursor entered its new row is dropped
+            ' first; still pending, Mono would take a row off the new list for it.
+            ArtikelBindingSource.CancelEdit()
             ' Detaching the grid before the binding source gets a new list lets it rebind to the
             ' new list's columns.
             DataGridViewRules.DataSource = Nothing

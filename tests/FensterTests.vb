@@ -102,6 +102,9 @@ Public Class FensterTests
         f.DataGridViewRules.Rows(0).Cells("Notiz").Value = "über Navigator"
         f.SaveToolStripButton.PerformClick()
         Assert.Equal(1, Anzahl("Notiz='über Navigator'"))
+        f.DataGridViewRules.CurrentCell = f.DataGridViewRules.Rows(1).Cells("Notiz")
+        f.ButtonSpeichern.PerformClick()
+        Assert.Equal("Post", f.DataGridViewRules.Rows(0).Cells("Methode").Value)
         f.Close()
     End Sub
 
