@@ -136,6 +136,9 @@ Public Class VersandKostenTool
             vorgang = New VorgangInBearbeitung(typ, nummer)
             Dim liste_beste_versand As List(Of ArtikelVertriebskosten)
             liste_beste_versand = ModuleVersand.BerechneVersandKosten(typ, nummer)
+            ' As in LoadData, the blank rule still pending from the grid's new row is dropped first;
+            ' else Mono would take a calculated line off the new list for it.
+            ArtikelBindingSource.CancelEdit()
             ' From here on the grid shows the calculated costs instead of the rule list.
             DataGridViewRules.DataSource = Nothing
             ArtikelBindingSource.DataSource = liste_beste_versand

@@ -34,6 +34,9 @@ Public Class BuchungTests
         Assert.Equal("REQ_VORGANG_UBERNAHME AN 2" & Environment.NewLine & "Update_Vorgang AN 2" & Environment.NewLine, ausgabe.ToString())
         f.txtFilterMethode.Text = "Post"
         Assert.False(f.ButtonBerechnungÜbernehmen.Enabled)
+        f.DataGridViewRules.CurrentCell = f.DataGridViewRules.Rows(1).Cells("Notiz")
+        f.TestberechnungÜbernahmeToolStripMenuItem.PerformClick()
+        Assert.Equal("Post 1 Paket je Kg 4.000|GLS 1 Paket je Kg 4.000|", String.Join("|", f.DataGridViewRules.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Methode").Value)))
         f.Close()
     End Sub
 
